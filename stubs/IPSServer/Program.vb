@@ -6,7 +6,6 @@
 Module Program
     Private ReadOnly Variables As New Dictionary(Of Integer, JsonNode)
     Private ReadOnly Messages As New List(Of JsonObject)
-    Private LastTimeStamp As Integer = 0
     Private Login As String
 
     Sub Main(ByVal args As String())
@@ -40,8 +39,7 @@ Module Program
             Case "SetValue"
                 Dim variableID = params(0).GetValue(Of Integer)()
                 Variables(variableID) = params(1).DeepClone()
-                LastTimeStamp += 1
-                Messages.Add(New JsonObject From {{"Message", 10603}, {"SenderID", variableID}, {"TimeStamp", LastTimeStamp}, {"Data", New JsonArray(params(1).DeepClone())}})
+                Messages.Add(New JsonObject From {{"Message", 10603}, {"SenderID", variableID}, {"TimeStamp", Messages.Count + 1}, {"Data", New JsonArray(params(1).DeepClone())}})
                 Return True
             Case "GetValue"
                 Dim variableID = params(0).GetValue(Of Integer)()
