@@ -1,7 +1,10 @@
 Public Class Form1
     Dim IPS_Comm As New IPS_JSONRPC
     Private Sub btSenden_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSenden.Click
-        Receive.Text = IPS_Comm.IPS_Request(tbIPS_IP.Text, tbBenutzer.Text, tbPassword.Text, tbBefehl.Text, tbParameter.Text, cbSSL.Checked)
+        Dim Result As Object = IPS_Comm.IPS_Request(tbIPS_IP.Text, tbBenutzer.Text, tbPassword.Text, tbBefehl.Text, tbParameter.Text, cbSSL.Checked)
+        ' An object or array result shows as its JSON text.
+        If TypeOf Result Is ICollection Then Result = New System.Web.Script.Serialization.JavaScriptSerializer().Serialize(Result)
+        Receive.Text = Result
     End Sub
 
     Private Sub btStartStop_MessageSink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btStartStop_MessageSink.Click

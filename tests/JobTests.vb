@@ -28,6 +28,8 @@ Public Class JobTests
         Using form = OpenForm(StandInServer.Password)
             Assert.Equal("True", Send(form, "SetValue", "40711, 21.5"))
             Assert.Equal("21.5", Send(form, "GetValue", "40711"))
+            ' A result that is an array of objects shows as JSON text.
+            Assert.StartsWith("[{""Message"":10603,""SenderID"":40711,", Send(form, "IPS_GetSnapshotChanges", "0"))
         End Using
     End Sub
 
